@@ -353,6 +353,19 @@ Partial Public Class Form1
         ResetsInterface()
     End Sub
 
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        ' The Batch Results grid is exported as the other two lists are.
+        If UserDGV1_BatchResults.DataGridView1.RowCount > 0 Then
+            DisableInterface()
+            btnExit.Enabled = True
+            btnExit.Text = "Cancel"
+            m_cDGV_to_XLS.WriteDataGridViewToXLS_COM(UserDGV1_BatchResults.DataGridView1, Nothing)
+            EnableInterface()
+        Else
+            MsgBox("There is nothing to export!")
+        End If
+        ResetsInterface()
+    End Sub
 
     Private Sub btnSelectExcelFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSelectExcelFile.Click
         ' Only a result of 1 counts as a live connection to Excel.
@@ -427,6 +440,12 @@ Partial Public Class Form1
         Dim dt As DataTable = Nothing
         m_cExcel.ReadColumn(txtReadLookUpColumn.Text, dt, CShort(txtReadStartAtRow.Text), 0)
         dt.Columns(0).ColumnName = "Path and File Name"
+        If optUseFolderLoadList.Checked = True Then
+            ' The list holds bare file names, so the chosen folder goes before each.
+            For Each DR As DataRow In dt.Rows
+                DR(0) = clsUtil.Path_FixTrailingSeparator(txtUseFolderListTab.Text, "") & DR(0).ToString
+            Next
+        End If
         If optDuplicatesYes.Checked = False Then
             ' ToTable with distinct set to True keeps one row per path.
             dt = dt.DefaultView.ToTable(True, dt.Columns(0).ColumnName)

@@ -412,11 +412,11 @@ Partial Public Class clsBatch
 
         Dim oProcess As System.Diagnostics.Process = System.Diagnostics.Process.Start(sPathAndFileName)
         oProcess.WaitForInputIdle()
-        ' The loop runs 121 times at 500 ms, about 60 seconds, until GetSW_2010(True) returns
-        ' True.
+        ' The loop runs 121 times at 500 ms, about 60 seconds, until GetSW_2009(True), the
+        ' version that Start Batch attaches to, returns True.
         For iCounter As Integer = 0 To 120 '1 minute
             System.Threading.Thread.Sleep(500) 'sleep 500 ms.
-            If GetSW_2010(True) = True Then Return True
+            If GetSW_2009(True) = True Then Return True
         Next
         MsgBox("The computer re-start SolidWorks fast enough. Please re-run this batch.", MsgBoxStyle.OkOnly)
         Return False

@@ -1,0 +1,4 @@
+Public Enum RetVal
+    Success = 1
+    Failure = 0
+End Enum

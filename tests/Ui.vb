@@ -1,0 +1,91 @@
+Imports System.Threading
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Runs every test body on one user-interface thread, where the program's window (the default
+''' instance My.Forms.Form1) lives, and answers the modal dialogs that the program opens: each is
+''' recorded with its text and closed with OK, after an optional answer by the test.
+''' </summary>
+Public Module Ui
+    Private s_oInvoker As Control
+    Public Dialogs As New List(Of String)
+    Public Answer As Action(Of Form)
+
+    Public ReadOnly Property Root As String
+        Get
+            Dim sDir As String = AppDomain.CurrentDomain.BaseDirectory
+            Do Until Directory.Exists(Path.Combine(sDir, "stubs"))
+                sDir = Path.GetDirectoryName(sDir.TrimEnd("/"c))
+            Loop
+            Return sDir
+        End Get
+    End Property
+
+    Public Sub Run(ByVal oAction As Action)
+        If s_oInvoker Is Nothing Then
+            Dim oReady As New ManualResetEvent(False)
+            Dim oThread As New Thread(Sub()
+                                          s_oInvoker = New Control
+                                          s_oInvoker.CreateControl()
+                                          Dim oTimer As New System.Windows.Forms.Timer With {.Interval = 50}
+                                          AddHandler oTimer.Tick, AddressOf AnswerDialogs
+                                          oTimer.Start()
+                                          oReady.Set()
+                                          Application.Run()
+                                      End Sub)
+            oThread.IsBackground = True
+            oThread.SetApartmentState(ApartmentState.STA)
+            oThread.Start()
+            oReady.WaitOne()
+        End If
+        Dim oError As Exception = Nothing
+        s_oInvoker.Invoke(New MethodInvoker(Sub()
+                                                 Try
+                                                     oAction()
+                                                 Catch ex As Exception
+                                                     oError = ex
+                                                 End Try
+                                             End Sub))
+        If oError IsNot Nothing Then Throw New Exception(oError.Message, oError)
+    End Sub
+
+    Private Sub AnswerDialogs(ByVal sender As Object, ByVal e As EventArgs)
+        For Each oForm As Form In Application.OpenForms.Cast(Of Form).ToList
+            If oForm.Modal AndAlso Not TypeOf oForm Is Base.frmSplashScreen AndAlso oForm.Visible Then
+                Dim oField = oForm.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                Dialogs.Add(If(oField IsNot Nothing, oField.GetValue(oForm), oForm.Text & ": " & String.Join(" ", oForm.Controls.Cast(Of Control).Select(Function(c) c.Text))))
+                If Answer IsNot Nothing Then Answer(oForm)
+                oForm.DialogResult = DialogResult.OK
+            End If
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' The program's window, started once as the application framework starts it.
+    ''' </summary>
+    Public Function MainForm() As Batch_Print_SW.Form1
+        Dim oForm As Batch_Print_SW.Form1 = Batch_Print_SW.My.MyProject.Forms.Form1
+        If Not oForm.Visible Then oForm.Show()
+        ' The splash keeps the window disabled while it shows.
+        Dim dEnd As Date = Now.AddSeconds(15)
+        Do Until oForm.Enabled Or Now > dEnd
+            Application.DoEvents()
+            Thread.Sleep(20)
+        Loop
+        Return oForm
+    End Function
+
+    ''' <summary>
+    ''' Calls a member that the program keeps to itself (an event handler or a protected raiser).
+    ''' </summary>
+    Public Function CallPrivate(ByVal oTarget As Object, ByVal sName As String, ParamArray oArgs() As Object) As Object
+        Dim oType As Type = oTarget.GetType
+        Do
+            Dim oMethod = oType.GetMethods(Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).FirstOrDefault(Function(m) m.Name = sName And m.GetParameters.Length = oArgs.Length)
+            If oMethod IsNot Nothing Then Return oMethod.Invoke(oTarget, oArgs)
+            oType = oType.BaseType
+        Loop
+    End Function
+
+End Module
