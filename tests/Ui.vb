@@ -11,6 +11,7 @@ Public Module Ui
     Private s_oInvoker As Control
     Public Dialogs As New List(Of String)
     Public Answer As Action(Of Form)
+    Public StartDialogs As List(Of String)
 
     Public ReadOnly Property Root As String
         Get
@@ -56,23 +57,30 @@ Public Module Ui
                 Dim oField = oForm.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
                 Dialogs.Add(If(oField IsNot Nothing, oField.GetValue(oForm), oForm.Text & ": " & String.Join(" ", oForm.Controls.Cast(Of Control).Select(Function(c) c.Text))))
                 If Answer IsNot Nothing Then Answer(oForm)
-                oForm.DialogResult = DialogResult.OK
+                Dim oOK As Button = Descendants(oForm).OfType(Of Button).FirstOrDefault(Function(b) b.Text = "OK")
+                If oOK IsNot Nothing Then oOK.PerformClick() Else oForm.DialogResult = DialogResult.OK
             End If
         Next
     End Sub
+
+    Private Function Descendants(ByVal oControl As Control) As IEnumerable(Of Control)
+        Return oControl.Controls.Cast(Of Control).SelectMany(Function(c) {c}.Concat(Descendants(c)))
+    End Function
 
     ''' <summary>
     ''' The program's window, started once as the application framework starts it.
     ''' </summary>
     Public Function MainForm() As Batch_Print_SW.Form1
         Dim oForm As Batch_Print_SW.Form1 = Batch_Print_SW.My.MyProject.Forms.Form1
-        If Not oForm.Visible Then oForm.Show()
+        If StartDialogs IsNot Nothing Then Return oForm
+        oForm.Show()
         ' The splash keeps the window disabled while it shows.
         Dim dEnd As Date = Now.AddSeconds(15)
         Do Until oForm.Enabled Or Now > dEnd
             Application.DoEvents()
             Thread.Sleep(20)
         Loop
+        StartDialogs = Dialogs.ToList
         Return oForm
     End Function
 
