@@ -15,7 +15,7 @@ Public Module Ui
 
     Public ReadOnly Property Root As String
         Get
-            Dim sDir As String = AppDomain.CurrentDomain.BaseDirectory
+            Dim sDir As String = Path.GetDirectoryName(Reflection.Assembly.GetExecutingAssembly.Location)
             Do Until Directory.Exists(Path.Combine(sDir, "stubs"))
                 sDir = Path.GetDirectoryName(sDir.TrimEnd("/"c))
             Loop
