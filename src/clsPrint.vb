@@ -37,10 +37,18 @@ Public Class clsPrint
     End Sub
 
     ''' <summary>
-    ''' Sends the file raw to the printer and waits until the spooler has taken it.
+    ''' Sends the file raw to the printer and waits until the spooler has taken it. The spooler
+    ''' reads the file from its input, so that the path is read the way the program writes it.
     ''' </summary>
     Public Shared Sub SendFileToPrinter(ByVal sPrinterName As String, ByVal sFile As String, ByVal iCopies As Integer)
-        Process.Start("lp", "-d """ & sPrinterName & """ -n " & iCopies & " -o raw """ & sFile & """").WaitForExit()
+        Dim oStart As New ProcessStartInfo("lp", "-d """ & sPrinterName & """ -n " & iCopies & " -o raw")
+        oStart.UseShellExecute = False
+        oStart.RedirectStandardInput = True
+        Dim oProcess As Process = Process.Start(oStart)
+        Dim bytFile() As Byte = System.IO.File.ReadAllBytes(sFile)
+        oProcess.StandardInput.BaseStream.Write(bytFile, 0, bytFile.Length)
+        oProcess.StandardInput.Close()
+        oProcess.WaitForExit()
     End Sub
 
 End Class
