@@ -69,6 +69,7 @@ Public Module Docs
     ''' </summary>
     Public Function StartBatch(ByVal f As Batch_Print_SW.Form1) As String
         Ui.Dialogs.Clear()
+        f.tabFilesSelection_BatchResults.SelectTab(0)
         f.UserDGV1_BatchResults.DataGridView1.DataSource = Nothing
         f.btnStartBatch.PerformClick()
         Return String.Join(vbLf, Ui.Dialogs)
