@@ -65,6 +65,15 @@ Public Module Docs
     End Sub
 
     ''' <summary>
+    ''' Checks the conversion formats given, and no other.
+    ''' </summary>
+    Public Sub CheckOnly(ByVal f As Batch_Print_SW.Form1, ParamArray oChecks() As CheckBox)
+        For Each oCheck As CheckBox In {f.chkSaveToCATIA, f.chkSaveToDWG, f.chkSaveToDXF, f.chkSaveToeDrawings, f.chkSaveToIGES, f.chkSaveToJPG, f.chkSaveToPDF, f.chkSaveToSTEP, f.chkSaveToSTL, f.chkSaveToTIF}
+            oCheck.Checked = oChecks.Contains(oCheck)
+        Next
+    End Sub
+
+    ''' <summary>
     ''' Clicks Start Batch and returns the messages it showed.
     ''' </summary>
     Public Function StartBatch(ByVal f As Batch_Print_SW.Form1) As String

@@ -71,9 +71,7 @@ Public Class ExcelTests
 
                    f.TabFileSelection.SelectedTab = f.TabPage2
                    f.TabPrintConvertZip.SelectedTab = f.TabPage7
-                   For Each oCheck As CheckBox In {f.chkSaveToCATIA, f.chkSaveToDWG, f.chkSaveToDXF, f.chkSaveToeDrawings, f.chkSaveToIGES, f.chkSaveToJPG, f.chkSaveToPDF, f.chkSaveToSTEP, f.chkSaveToSTL, f.chkSaveToTIF}
-                       oCheck.Checked = (oCheck Is f.chkSaveToIGES)
-                   Next
+                   Docs.CheckOnly(f, f.chkSaveToIGES)
                    f.radUseInitialFileLocationConvertion.Checked = True
                    f.txtReadDataFromFile.Text = oFound.ListBox1.Items(0)
                    f.txtReadSheetNumber.Text = "2"

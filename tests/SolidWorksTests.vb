@@ -13,9 +13,7 @@ Public Class SolidWorksTests
                    Dim sFiles() As String = Docs.Set3(sFolder)
                    Dim sOut As String = Docs.NewFolder & "\"
                    Docs.DropList(f, f.TabPage7, {sFiles(0), sFiles(2), Path.Combine(sFolder, "Gone.sldprt")})
-                   For Each oCheck As CheckBox In {f.chkSaveToCATIA, f.chkSaveToDWG, f.chkSaveToDXF, f.chkSaveToeDrawings, f.chkSaveToIGES, f.chkSaveToJPG, f.chkSaveToPDF, f.chkSaveToSTEP, f.chkSaveToSTL, f.chkSaveToTIF}
-                       oCheck.Checked = True
-                   Next
+                   Docs.CheckOnly(f, f.chkSaveToCATIA, f.chkSaveToDWG, f.chkSaveToDXF, f.chkSaveToeDrawings, f.chkSaveToIGES, f.chkSaveToJPG, f.chkSaveToPDF, f.chkSaveToSTEP, f.chkSaveToSTL, f.chkSaveToTIF)
                    f.chkSaveToDWGScale1To1.Checked = True
                    f.chkExportAs3D.Checked = True
                    f.radUseFolderConvertion.Checked = True
@@ -29,9 +27,7 @@ Public Class SolidWorksTests
                                  "Frame.CGR", "Frame.EDRW", "Frame.dwg", "Frame.dxf", "Frame.igs", "Frame.jpg", "Frame.pdf", "Frame.step", "Frame.stl", "Frame.tif"},
                                 Directory.GetFiles(sOut).Select(Function(s) Path.GetFileName(s)).OrderBy(Function(s) s, StringComparer.Ordinal))
 
-                   For Each oCheck As CheckBox In {f.chkSaveToCATIA, f.chkSaveToDWG, f.chkSaveToeDrawings, f.chkSaveToIGES, f.chkSaveToJPG, f.chkSaveToPDF, f.chkSaveToSTEP, f.chkSaveToSTL, f.chkSaveToTIF}
-                       oCheck.Checked = False
-                   Next
+                   Docs.CheckOnly(f, f.chkSaveToDXF)
                    f.chkSaveToDWGScale1To1.Checked = False
                    f.radUseInitialFileLocationConvertion.Checked = True
                    Docs.StartBatch(f)
@@ -45,9 +41,7 @@ Public Class SolidWorksTests
                    Dim f = Ui.MainForm()
                    Docs.StartSolidWorks()
                    Docs.DropList(f, f.TabPage7, {Docs.Make(Docs.NewFolder, "a.sldprt", "part")})
-                   For Each oCheck As CheckBox In {f.chkSaveToCATIA, f.chkSaveToDWG, f.chkSaveToDXF, f.chkSaveToeDrawings, f.chkSaveToIGES, f.chkSaveToJPG, f.chkSaveToPDF, f.chkSaveToSTEP, f.chkSaveToSTL, f.chkSaveToTIF}
-                       oCheck.Checked = False
-                   Next
+                   Docs.CheckOnly(f)
                    f.radUseInitialFileLocationConvertion.Checked = True
                    Assert.Equal("You are in Convert mode but there is no file format selected to convert to.", Docs.StartBatch(f))
                    f.chkSaveToSTEP.Checked = True
@@ -74,9 +68,7 @@ Public Class SolidWorksTests
                    Dim sFiles() As String = Docs.Set3(sFolder)
                    oSW.OpenDoc6(sFiles(0), 3, 0, "", 0, 0)
                    oSW.OpenDoc6(sFiles(2), 1, 0, "", 0, 0)
-                   For Each oCheck As CheckBox In {f.chkSaveToCATIA, f.chkSaveToDWG, f.chkSaveToDXF, f.chkSaveToeDrawings, f.chkSaveToIGES, f.chkSaveToJPG, f.chkSaveToPDF, f.chkSaveToSTEP, f.chkSaveToSTL, f.chkSaveToTIF}
-                       oCheck.Checked = (oCheck Is f.chkSaveToSTEP)
-                   Next
+                   Docs.CheckOnly(f, f.chkSaveToSTEP)
                    f.radUseInitialFileLocationConvertion.Checked = True
                    f.TabPrintConvertZip.SelectedTab = f.TabPage7
                    f.TabFileSelection.SelectedTab = f.TabPage4
@@ -127,9 +119,7 @@ Public Class SolidWorksTests
                    Dim sFolder As String = Docs.NewFolder
                    Dim sFiles() As String = Docs.Set3(sFolder)
                    Docs.DropList(f, f.TabPage7, sFiles)
-                   For Each oCheck As CheckBox In {f.chkSaveToCATIA, f.chkSaveToDWG, f.chkSaveToDXF, f.chkSaveToeDrawings, f.chkSaveToIGES, f.chkSaveToJPG, f.chkSaveToPDF, f.chkSaveToSTEP, f.chkSaveToSTL, f.chkSaveToTIF}
-                       oCheck.Checked = (oCheck Is f.chkSaveToSTL)
-                   Next
+                   Docs.CheckOnly(f, f.chkSaveToSTL)
                    f.radUseInitialFileLocationConvertion.Checked = True
                    f.txtSWPath.Text = Path.Combine(Ui.Root, "stubs", "bin", "SLDWORKS")
                    f.txtFileCountBeforeRestartSW.Text = "1"
