@@ -39,8 +39,9 @@ Public Class PrintTests
                    Dim sFiles() As String = Docs.Set3(sFolder)
                    Docs.DropList(f, f.TabPage6, sFiles.Concat({Path.Combine(sFolder, "Gone.slddrw"), Docs.Make(sFolder, "notes.txt", "x")}).ToArray)
                    f.lstPlotDevices.Text = "Plotter"
-                   f.lstMediaSizes.Text = "A4"
-                   Dim iA4 As Integer = New Drawing.Printing.PrinterSettings With {.PrinterName = "Plotter"}.PaperSizes.Cast(Of Drawing.Printing.PaperSize).First(Function(p) p.PaperName = "A4").RawKind
+                   f.lstMediaSizes.Text = "US Legal"
+                   Dim iLegal As Integer = New Drawing.Printing.PrinterSettings With {.PrinterName = "Plotter"}.PaperSizes.Cast(Of Drawing.Printing.PaperSize).First(Function(p) p.PaperName = "US Legal").RawKind
+                   Assert.NotEqual(0, iLegal)
                    f.chkUseSizeSavedInDoc.Checked = False
                    f.chkScaleToFit.Checked = False
                    f.txtScale.Text = "50"
@@ -52,7 +53,7 @@ Public Class PrintTests
                    Assert.Equal({"Printed OK.", "Printed OK.", "Printed OK.", "File not found.", "Cannot open file."}, Docs.Statuses(f))
                    Dim sText As String = PlotterReceived(lStart, "PLOT " & sFiles(2))
                    Assert.Equal("PLOT " & sFiles(0) & vbLf & "Sheets: S1, S2" & vbLf & "Copies: 2" & vbLf & "Printer: Plotter" & vbLf & "Orientation: Landscape" & vbLf &
-                                "Paper size: " & iA4 & vbLf & "Scale: 50%" & vbLf, Plot(sText, sFiles(0)))
+                                "Paper size: " & iLegal & vbLf & "Scale: 50%" & vbLf, Plot(sText, sFiles(0)))
                    Assert.Contains("Sheets: A, B", Plot(sText, sFiles(1)))
                    Assert.Contains("Sheets: " & vbLf, Plot(sText, sFiles(2)))
 

@@ -49,3 +49,29 @@ Public Class ZipTests
     End Sub
 
 End Class
+
+Public Class CancelTests
+
+    <Fact>
+    Public Sub ExitReadsCancelDuringABatchAndStopsIt()
+        Ui.Run(Sub()
+                   Dim f = Ui.MainForm()
+                   Docs.DropList(f, f.TabPage8, Docs.Set3(Docs.NewFolder))
+                   f.txtZipFileLocation.Text = Docs.NewFolder
+                   f.radZipFilesIndividually.Checked = True
+                   Dim sCaption As String = ""
+                   Dim oTimer As New Timer With {.Interval = 1}
+                   AddHandler oTimer.Tick, Sub()
+                                               oTimer.Stop()
+                                               sCaption = f.btnExit.Text
+                                               f.btnExit.PerformClick()
+                                           End Sub
+                   oTimer.Start()
+                   Docs.StartBatch(f)
+                   Assert.Equal("Cancel", sCaption)
+                   Assert.Equal("Exit", f.btnExit.Text)
+                   Assert.Contains("Pending.", Docs.Statuses(f))
+               End Sub)
+    End Sub
+
+End Class
