@@ -27,6 +27,7 @@ Public Class BaseTests
                    oGrid.Rows.Clear()
                    f.chkUseSubFolders.Checked = False
                    f.txtSelectFolderSearchFoldersTab.Text = sFolder
+                   f.tabFilesSelection_BatchResults.SelectTab(0)
                    f.TabFileSelection.SelectedTab = f.TabPage3
                    f.btnSelectFolderSearchFoldersTab.PerformClick()
                    Assert.Equal({sFolder & "/a.sldprt"}, oGrid.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(0).Value.ToString.Replace("\", "/")))

@@ -60,6 +60,7 @@ Public Module Docs
         For Each sFile As String In sFiles
             f.UserDGV_DragDrop.DataGridView1.Rows.Add(sFile)
         Next
+        f.tabFilesSelection_BatchResults.SelectTab(0)
         f.TabFileSelection.SelectedTab = f.TabPage1
         f.TabPrintConvertZip.SelectedTab = oJobTab
     End Sub

@@ -134,4 +134,24 @@ Public Class SolidWorksTests
                End Sub)
     End Sub
 
+    <Fact>
+    Public Sub TwoSolidWorksSessionsAreRefusedAndTheProgramCloses()
+        Dim oSecond As Process = Nothing
+        Ui.Run(Sub()
+                   Dim f = Ui.MainForm()
+                   Docs.StartSolidWorks()
+                   oSecond = Process.Start(Path.Combine(Ui.Root, "stubs", "bin", "SLDWORKS"))
+                   Docs.DropList(f, f.TabPage7, {Docs.Make(Docs.NewFolder, "a.sldprt", "part")})
+                   Ui.Dialogs.Clear()
+                   Try
+                       f.btnStartBatch.PerformClick()
+                   Catch ex As Exception
+                   End Try
+                   Assert.Equal("You have multiple SolidWorks sessions open!" & vbCrLf & "Please close the extra SolidWorks session and try again!", Ui.Dialogs.First)
+                   Assert.True(f.IsDisposed Or Not f.Visible)
+               End Sub)
+        oSecond.Kill()
+        oSecond.WaitForExit()
+    End Sub
+
 End Class

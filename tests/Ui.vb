@@ -9,6 +9,7 @@ Imports System.Threading
 ''' </summary>
 Public Module Ui
     Private s_oInvoker As Control
+    Private s_oThread As Thread
     Public Dialogs As New List(Of String)
     Public Answer As Action(Of Form)
     Public StartDialogs As List(Of String)
@@ -24,9 +25,11 @@ Public Module Ui
     End Property
 
     Public Sub Run(ByVal oAction As Action)
-        If s_oInvoker Is Nothing Then
+        If s_oThread Is Nothing OrElse Not s_oThread.IsAlive Then
+            ' A test that closes the program (Application.Exit) ends the thread; the next starts anew.
+            StartDialogs = Nothing
             Dim oReady As New ManualResetEvent(False)
-            Dim oThread As New Thread(Sub()
+            s_oThread = New Thread(Sub()
                                           s_oInvoker = New Control
                                           s_oInvoker.CreateControl()
                                           Dim oTimer As New System.Windows.Forms.Timer With {.Interval = 50}
@@ -35,9 +38,9 @@ Public Module Ui
                                           oReady.Set()
                                           Application.Run()
                                       End Sub)
-            oThread.IsBackground = True
-            oThread.SetApartmentState(ApartmentState.STA)
-            oThread.Start()
+            s_oThread.IsBackground = True
+            s_oThread.SetApartmentState(ApartmentState.STA)
+            s_oThread.Start()
             oReady.WaitOne()
         End If
         Dim oError As Exception = Nothing
