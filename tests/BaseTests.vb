@@ -15,7 +15,7 @@ Public Class BaseTests
     End Sub
 
     <Fact>
-    Public Sub FolderSearchFindsSolidWorksFilesWithAndWithoutSubfolders()
+    Public Sub FolderSearchFindsSolidWorksFilesWithAndWithoutSubfoldersAndSelectFilesAddsMore()
         Ui.Run(Sub()
                    Dim f = Ui.MainForm()
                    Dim sFolder As String = Docs.NewFolder
@@ -35,6 +35,16 @@ Public Class BaseTests
                    f.btnSelectFolderSearchFoldersTab.PerformClick()
                    Assert.Equal(3, oGrid.RowCount)
                    Assert.EndsWith("sub/b.slddrw", oGrid.Rows(2).Cells(0).Value.ToString.Replace("\", "/"))
+                   Ui.Answer = Sub(oForm)
+                                   Ui.Descendants(oForm).OfType(Of ComboBox).ElementAt(1).Text = sFolder & "/c.txt"
+                                   Ui.Descendants(oForm).OfType(Of Button).First(Function(b) b.Text = "Open").PerformClick()
+                               End Sub
+                   Try
+                       f.btnSelectFiles.PerformClick()
+                   Finally
+                       Ui.Answer = Nothing
+                   End Try
+                   Assert.Equal(sFolder & "/c.txt", oGrid.Rows(3).Cells(0).Value)
                    Assert.Equal("Exit", f.btnExit.Text)
                End Sub)
     End Sub

@@ -149,6 +149,7 @@ Public Class SolidWorksTests
                    End Try
                    Assert.Equal("You have multiple SolidWorks sessions open!" & vbCrLf & "Please close the extra SolidWorks session and try again!", Ui.Dialogs.First)
                    Assert.True(f.IsDisposed Or Not f.Visible)
+                   Assert.Matches("ErrorNumber\t*\r?\n$", File.ReadAllText(Base.clsLogToFile.LogFile))
                End Sub)
         oSecond.Kill()
         oSecond.WaitForExit()

@@ -66,7 +66,7 @@ Public Module Ui
         Next
     End Sub
 
-    Private Function Descendants(ByVal oControl As Control) As IEnumerable(Of Control)
+    Public Function Descendants(ByVal oControl As Control) As IEnumerable(Of Control)
         Return oControl.Controls.Cast(Of Control).SelectMany(Function(c) {c}.Concat(Descendants(c)))
     End Function
 
