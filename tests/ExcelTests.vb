@@ -66,14 +66,24 @@ Public Class ExcelTests
                        oSheet.Cell("C6").Value = "after the gap"
                        oBook.SaveAs(sList)
                    End Using
-                   Dim oFound As New Batch_Print_SW.FormFoundExelFiles
-                   Assert.Equal({sExcel & "\list.xlsx"}, oFound.ListBox1.Items.Cast(Of String))
-
+                   f.tabFilesSelection_BatchResults.SelectTab(0)
                    f.TabFileSelection.SelectedTab = f.TabPage2
+                   Dim sListed() As String = Nothing
+                   Ui.Answer = Sub(oForm)
+                                   Dim oFound As Batch_Print_SW.FormFoundExelFiles = oForm
+                                   sListed = oFound.ListBox1.Items.Cast(Of String).ToArray
+                                   oFound.ListBox1.SelectedIndex = 0
+                               End Sub
+                   Try
+                       f.btnSelectExcelFile.PerformClick()
+                   Finally
+                       Ui.Answer = Nothing
+                   End Try
+                   Assert.Equal({sExcel & "\list.xlsx"}, sListed)
+                   Assert.Equal(sExcel & "\list.xlsx", f.txtReadDataFromFile.Text)
                    f.TabPrintConvertZip.SelectedTab = f.TabPage7
                    Docs.CheckOnly(f, f.chkSaveToIGES)
                    f.radUseInitialFileLocationConvertion.Checked = True
-                   f.txtReadDataFromFile.Text = oFound.ListBox1.Items(0)
                    f.txtReadSheetNumber.Text = "2"
                    f.txtReadLookUpColumn.Text = "C"
                    f.txtReadStartAtRow.Text = "2"
