@@ -24,7 +24,8 @@ Public Class clsMainFormSettings
         Dim oValues As New Collections.Generic.Dictionary(Of String, String)
         Dim sLine As String
         For Each sLine In File.ReadAllLines(sFile)
-            If InStr(sLine, "=") > 0 Then oValues(Left(sLine, InStr(sLine, "=") - 1)) = Mid(sLine, InStr(sLine, "=") + 1)
+            Dim sPair() As String = Split(sLine, "=", 2)
+            If sPair.Length = 2 Then oValues(sPair(0)) = sPair(1)
         Next
         If oValues.ContainsKey("$this.Bounds") Then
             Dim s() As String = Split(oValues("$this.Bounds"), ",")

@@ -51,10 +51,11 @@ Public Class ExcelWorkbooks
         Do While File.Exists(Path.Combine(ExcelApplication.Folder, "Book" & i & ".xlsx"))
             i += 1
         Loop
+        Dim sFile As String = Path.Combine(ExcelApplication.Folder, "Book" & i & ".xlsx")
         Dim oBook As New XLWorkbook
         oBook.AddWorksheet("Sheet1")
-        oBook.SaveAs(Path.Combine(ExcelApplication.Folder, "Book" & i & ".xlsx"))
-        Return New ExcelWorkbook(Path.Combine(ExcelApplication.Folder, "Book" & i & ".xlsx"))
+        oBook.SaveAs(sFile)
+        Return New ExcelWorkbook(sFile)
     End Function
 
 End Class
@@ -123,7 +124,7 @@ Public Class ExcelWorksheet
 End Class
 
 Public Class ExcelRange
-    Private m_oBook As ExcelWorkbook
+    Friend m_oBook As ExcelWorkbook
     Friend m_oCell As IXLCell
 
     Friend Sub New(ByVal oBook As ExcelWorkbook, ByVal oCell As IXLCell)
@@ -143,7 +144,7 @@ Public Class ExcelRange
 
     Public ReadOnly Property Interior As ExcelInterior
         Get
-            Return New ExcelInterior(Me, m_oBook)
+            Return New ExcelInterior(Me)
         End Get
     End Property
 
@@ -151,17 +152,15 @@ End Class
 
 Public Class ExcelInterior
     Private m_oRange As ExcelRange
-    Private m_oBook As ExcelWorkbook
 
-    Friend Sub New(ByVal oRange As ExcelRange, ByVal oBook As ExcelWorkbook)
+    Friend Sub New(ByVal oRange As ExcelRange)
         m_oRange = oRange
-        m_oBook = oBook
     End Sub
 
     Public WriteOnly Property ColorIndex As Integer
         Set(ByVal value As Integer)
             m_oRange.m_oCell.Style.Fill.BackgroundColor = XLColor.FromIndex(value)
-            m_oBook.m_oBook.Save()
+            m_oRange.m_oBook.m_oBook.Save()
         End Set
     End Property
 

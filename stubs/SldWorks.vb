@@ -224,7 +224,7 @@ Public Class ModelDoc2
     ''' </summary>
     Friend Function SheetsToPrint(ByVal iPageArray As Integer) As List(Of Sheet)
         If iPageArray = -1 Then Return New List(Of Sheet) From {m_oActiveSheet}
-        If iPageArray > 0 Then Return m_oSheets.GetRange(Math.Min(iPageArray - 1, m_oSheets.Count), If(iPageArray <= m_oSheets.Count, 1, 0))
+        If iPageArray > 0 Then Return m_oSheets.Skip(iPageArray - 1).Take(1).ToList
         Return m_oSheets
     End Function
 

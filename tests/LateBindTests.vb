@@ -39,7 +39,7 @@ Public Class LateBindTests
                    Assert.False(cSW.SaveToPDF(True, "/no/such/folder\"))
 
                    Assert.True(cSW.OpenDoc(sFiles(2)))
-                   Dim lStart As Long = If(File.Exists(If(Environ("PLOTTER_OUTPUT"), "/tmp/plotter-output.txt")), New FileInfo(If(Environ("PLOTTER_OUTPUT"), "/tmp/plotter-output.txt")).Length, 0)
+                   Dim lStart As Long = PrintTests.OutputSize()
                    Assert.True(cSW.Print("Plotter", -2, 2, True, False, 75, 1))
                    Assert.Contains("PLOT " & sFiles(2) & vbLf, PrintTests.PlotterReceived(lStart, "PLOT " & sFiles(2)))
                    Docs.CloseAll(oSW)

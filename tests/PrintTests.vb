@@ -19,7 +19,7 @@ Public Class PrintTests
         Return sText
     End Function
 
-    Private Shared Function OutputSize() As Long
+    Friend Shared Function OutputSize() As Long
         Return If(File.Exists(PlotterOutput), File.ReadAllText(PlotterOutput).Length, 0)
     End Function
 
