@@ -46,12 +46,13 @@ Public Class FormFoundExelFiles
         End If
 
 
-        ' Hides rather than closes, so the caller can still read Tag.
-        Me.Hide()
+        ' Ending the dialog through DialogResult hides the form without disposing it, so the caller
+        ' can still read Tag, and the owner window takes input again.
+        Me.DialogResult = DialogResult.OK
     End Sub
 
     Private Sub btnCancel_Click(sender As System.Object, e As System.EventArgs) Handles btnCancel.Click
-        Me.Hide()
+        Me.DialogResult = DialogResult.Cancel
     End Sub
 
 End Class

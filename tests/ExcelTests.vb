@@ -81,6 +81,15 @@ Public Class ExcelTests
                    End Try
                    Assert.Equal({sExcel & "\list.xlsx"}, sListed)
                    Assert.Equal(sExcel & "\list.xlsx", f.txtReadDataFromFile.Text)
+                   Assert.True(f.Enabled)
+                   Ui.Answer = Sub(oForm) CType(oForm, Batch_Print_SW.FormFoundExelFiles).btnCancel.PerformClick()
+                   Try
+                       f.btnSelectExcelFile.PerformClick()
+                   Finally
+                       Ui.Answer = Nothing
+                   End Try
+                   Assert.Equal(sExcel & "\list.xlsx", f.txtReadDataFromFile.Text)
+                   Assert.True(f.Enabled)
                    f.TabPrintConvertZip.SelectedTab = f.TabPage7
                    Docs.CheckOnly(f, f.chkSaveToIGES)
                    f.radUseInitialFileLocationConvertion.Checked = True

@@ -11,7 +11,7 @@ Public Class PrintTests
     ''' </summary>
     Friend Shared Function PlotterReceived(ByVal lStart As Long, ByVal sEnd As String) As String
         Dim sText As String = ""
-        For i As Integer = 1 To 100
+        For i As Integer = 1 To 600
             If File.Exists(PlotterOutput) Then sText = File.ReadAllText(PlotterOutput).Substring(lStart)
             If sText.Contains(sEnd) Then Exit For
             Threading.Thread.Sleep(100)

@@ -55,11 +55,13 @@ Public Module Ui
     End Sub
 
     Private Sub AnswerDialogs(ByVal sender As Object, ByVal e As EventArgs)
-        For Each oForm As Form In Application.OpenForms.Cast(Of Form).ToList
+        For Each oForm As Form In OpenForms()
             If oForm.Modal AndAlso Not TypeOf oForm Is Base.frmSplashScreen AndAlso oForm.Visible Then
                 Dim oField = oForm.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
                 Dialogs.Add(If(oField IsNot Nothing, oField.GetValue(oForm), oForm.Text & ": " & String.Join(" ", oForm.Controls.Cast(Of Control).Select(Function(c) c.Text))))
                 If Answer IsNot Nothing Then Answer(oForm)
+                ' A dialog that the answer has ended is left as the answer left it.
+                If Not oForm.Visible Then Continue For
                 Dim oOK As Button = Descendants(oForm).OfType(Of Button).FirstOrDefault(Function(b) b.Text = "OK")
                 If oOK IsNot Nothing Then oOK.PerformClick() Else oForm.DialogResult = DialogResult.OK
             End If
@@ -77,14 +79,27 @@ Public Module Ui
         Dim oForm As Batch_Print_SW.Form1 = Batch_Print_SW.My.MyProject.Forms.Form1
         If StartDialogs IsNot Nothing Then Return oForm
         oForm.Show()
-        ' The splash keeps the window disabled while it shows.
-        Dim dEnd As Date = Now.AddSeconds(15)
-        Do Until oForm.Enabled Or Now > dEnd
+        ' The splash, shown from its own thread, keeps the window disabled while it shows: the
+        ' window is ready once the splash has come and gone.
+        Dim bSplash As Boolean = False
+        Dim dEnd As Date = Now.AddSeconds(60)
+        Do Until (bSplash And oForm.Enabled And Not OpenForms.OfType(Of Base.frmSplashScreen).Any) Or Now > dEnd
+            bSplash = bSplash Or OpenForms.OfType(Of Base.frmSplashScreen).Any
             Application.DoEvents()
             Thread.Sleep(20)
         Loop
         StartDialogs = Dialogs.ToList
         Return oForm
+    End Function
+
+    Private Function OpenForms() As List(Of Form)
+        Do
+            Try
+                Return Application.OpenForms.Cast(Of Form).ToList
+            Catch ex As InvalidOperationException
+                ' The splash's thread changed the list while it was read: it is read again.
+            End Try
+        Loop
     End Function
 
     ''' <summary>

@@ -60,17 +60,20 @@ Public Class CancelTests
                    f.txtZipFileLocation.Text = Docs.NewFolder
                    f.radZipFilesIndividually.Checked = True
                    Dim sCaption As String = ""
-                   Dim oTimer As New Timer With {.Interval = 1}
-                   AddHandler oTimer.Tick, Sub()
-                                               oTimer.Stop()
-                                               sCaption = f.btnExit.Text
-                                               f.btnExit.PerformClick()
-                                           End Sub
-                   oTimer.Start()
+                   ' Exit is clicked when the batch marks its first row "Zipping...".
+                   Dim oClick As DataColumnChangeEventHandler = Sub(sender, e)
+                                                                    If sCaption = "" AndAlso e.Column.ColumnName = "Status" AndAlso CStr(e.ProposedValue) = "Zipping..." Then
+                                                                        sCaption = f.btnExit.Text
+                                                                        f.btnExit.PerformClick()
+                                                                    End If
+                                                                End Sub
+                   Dim oHook As EventHandler = Sub() If TypeOf Docs.Results(f) Is DataTable Then AddHandler Docs.Results(f).ColumnChanged, oClick
+                   AddHandler f.UserDGV1_BatchResults.DataGridView1.DataSourceChanged, oHook
                    Docs.StartBatch(f)
+                   RemoveHandler f.UserDGV1_BatchResults.DataGridView1.DataSourceChanged, oHook
                    Assert.Equal("Cancel", sCaption)
                    Assert.Equal("Exit", f.btnExit.Text)
-                   Assert.Contains("Pending.", Docs.Statuses(f))
+                   Assert.Equal({"Zipped OK.", "Pending.", "Pending."}, Docs.Statuses(f))
                End Sub)
     End Sub
 
