@@ -170,6 +170,11 @@ Partial Public Class Form1
             End If
             ' An empty copy count defaults to 1.
             If Len(txtNumberCopies.Text) < 1 Then txtNumberCopies.Text = "1"
+            If IsNumeric(txtNumberCopies.Text) = False Then
+                txtNumberCopies.Focus()
+                MsgBox("Please enter the number of copies to print.")
+                Exit Sub
+            End If
             m_cBatch.iNumberCopies = CInt(txtNumberCopies.Text)
 
             m_cBatch.bUseSizeSavedInDoc = chkUseSizeSavedInDoc.Checked 'If no paper size is selected, solidworks print user last saved parameters in the document
@@ -473,11 +478,22 @@ Partial Public Class Form1
         End If
 
         Dim dt As DataTable = Nothing
-        ' Colours are placed by position: the Nth row of dtFiles colours sheet row StartAtRow + N
-        ' - 1, e.g. start 5 puts the third row on sheet row 7.
+        ' Colours are placed by position: the Nth row colours sheet row StartAtRow + N - 1, e.g.
+        ' start 5 puts the third row on sheet row 7. With "Duplicates: No" dtFiles holds one row
+        ' per path, so the rows are taken in sheet order, each sheet path finding its own row.
+        Dim oRows As IEnumerable = dtFiles.Rows
+        If optDuplicatesYes.Checked = False Then
+            Dim dvFiles As New DataView(dtFiles, "", "Path and File Name", DataViewRowState.CurrentRows)
+            Dim oSheetRows As New ArrayList
+            m_cExcel.ReadColumn(txtReadLookUpColumn.Text, dt, CShort(txtReadStartAtRow.Text), 0)
+            For Each oCell As DataRow In dt.Rows
+                oSheetRows.Add(dvFiles(dvFiles.Find(IIf(optUseFolderLoadList.Checked, clsUtil.Path_FixTrailingSeparator(txtUseFolderListTab.Text, ""), "") & oCell(0).ToString)).Row)
+            Next
+            oRows = oSheetRows
+        End If
         Dim iRowIndex As Integer = CShort(txtReadStartAtRow.Text)
         Dim DR As DataRow
-        For Each DR In dtFiles.Rows
+        For Each DR In oRows
             ' Status text must match these strings exactly; any other status leaves the cell
             ' uncoloured.
             If DR("Status").ToString = "Printed OK." Or DR("Status").ToString = "Converted OK." Or DR("Status").ToString = "Zipped OK." Then

@@ -463,19 +463,21 @@ Partial Public Class clsBatch
                 End If
                 oRow("Status") = "Converting."
                 Windows.Forms.Application.DoEvents()
-                ' Every checked format is attempted, in this order. The choices are read straight
-                ' from the form controls, so the bSaveTo properties have no effect here.
-                If oForm1.chkSaveToCATIA.Checked = True Then bConvertOK = SaveToCATIA(oForm1.radUseFolderConvertion.Checked, oForm1.txtConvertedFileLocation.Text)
-                If oForm1.chkSaveToDWG.Checked = True Then bConvertOK = SaveToDWG(oForm1.radUseFolderConvertion.Checked, oForm1.txtConvertedFileLocation.Text)
-                If oForm1.chkSaveToDXF.Checked = True Then bConvertOK = SaveToDXF(oForm1.radUseFolderConvertion.Checked, oForm1.txtConvertedFileLocation.Text)
-                If oForm1.chkSaveToeDrawings.Checked = True Then bConvertOK = SaveToeDrawings(oForm1.radUseFolderConvertion.Checked, oForm1.txtConvertedFileLocation.Text)
-                If oForm1.chkSaveToIGES.Checked = True Then bConvertOK = SaveToIGES(oForm1.radUseFolderConvertion.Checked, oForm1.txtConvertedFileLocation.Text)
-                If oForm1.chkSaveToJPG.Checked = True Then bConvertOK = SaveToJPG(oForm1.radUseFolderConvertion.Checked, oForm1.txtConvertedFileLocation.Text)
-                If oForm1.chkSaveToPDF.Checked = True Then bConvertOK = SaveToPDF3D(oForm1.radUseFolderConvertion.Checked, oForm1.txtConvertedFileLocation.Text, oForm1.chkExportAs3D.Checked)
-                If oForm1.chkSaveToSTEP.Checked = True Then bConvertOK = SaveToSTEP(oForm1.radUseFolderConvertion.Checked, oForm1.txtConvertedFileLocation.Text)
-                If oForm1.chkSaveToSTL.Checked = True Then bConvertOK = SaveToSTL(oForm1.radUseFolderConvertion.Checked, oForm1.txtConvertedFileLocation.Text)
-                If oForm1.chkSaveToTIF.Checked = True Then bConvertOK = SaveToTIF(oForm1.radUseFolderConvertion.Checked, oForm1.txtConvertedFileLocation.Text)
-                oRow("Status") = "Converted OK."
+                ' Every checked format is attempted, in this order, and one failed save fails the
+                ' row. The choices are read straight from the form controls, so the bSaveTo
+                ' properties have no effect here.
+                bConvertOK = True
+                If oForm1.chkSaveToCATIA.Checked = True Then bConvertOK = SaveToCATIA(oForm1.radUseFolderConvertion.Checked, oForm1.txtConvertedFileLocation.Text) And bConvertOK
+                If oForm1.chkSaveToDWG.Checked = True Then bConvertOK = SaveToDWG(oForm1.radUseFolderConvertion.Checked, oForm1.txtConvertedFileLocation.Text) And bConvertOK
+                If oForm1.chkSaveToDXF.Checked = True Then bConvertOK = SaveToDXF(oForm1.radUseFolderConvertion.Checked, oForm1.txtConvertedFileLocation.Text) And bConvertOK
+                If oForm1.chkSaveToeDrawings.Checked = True Then bConvertOK = SaveToeDrawings(oForm1.radUseFolderConvertion.Checked, oForm1.txtConvertedFileLocation.Text) And bConvertOK
+                If oForm1.chkSaveToIGES.Checked = True Then bConvertOK = SaveToIGES(oForm1.radUseFolderConvertion.Checked, oForm1.txtConvertedFileLocation.Text) And bConvertOK
+                If oForm1.chkSaveToJPG.Checked = True Then bConvertOK = SaveToJPG(oForm1.radUseFolderConvertion.Checked, oForm1.txtConvertedFileLocation.Text) And bConvertOK
+                If oForm1.chkSaveToPDF.Checked = True Then bConvertOK = SaveToPDF3D(oForm1.radUseFolderConvertion.Checked, oForm1.txtConvertedFileLocation.Text, oForm1.chkExportAs3D.Checked) And bConvertOK
+                If oForm1.chkSaveToSTEP.Checked = True Then bConvertOK = SaveToSTEP(oForm1.radUseFolderConvertion.Checked, oForm1.txtConvertedFileLocation.Text) And bConvertOK
+                If oForm1.chkSaveToSTL.Checked = True Then bConvertOK = SaveToSTL(oForm1.radUseFolderConvertion.Checked, oForm1.txtConvertedFileLocation.Text) And bConvertOK
+                If oForm1.chkSaveToTIF.Checked = True Then bConvertOK = SaveToTIF(oForm1.radUseFolderConvertion.Checked, oForm1.txtConvertedFileLocation.Text) And bConvertOK
+                If bConvertOK = True Then oRow("Status") = "Converted OK." Else oRow("Status") = "Converting failed."
                 ' Unlike printing, the document is closed on every tab, including "Active
                 ' Document".
                 CloseDocument(oRow("Path and File Name").ToString)

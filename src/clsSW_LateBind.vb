@@ -798,13 +798,16 @@ Public Class clsSW_LateBind
         Dim sActiveDocumentFullName As String
         'FYI .EDRW = eDrawings drawing
         'FYI .EPRT = eDrawings part
+        'FYI .EASM = eDrawings assembly
 
         sActiveDocumentFullName = GetActiveDocumentFullName()
-        ' Only drawings and parts get an eDrawings extension; the test ignores case.
+        ' Drawings, parts and assemblies each get their eDrawings extension; the test ignores case.
         If System.IO.Path.GetExtension(sActiveDocumentFullName).ToUpper() = ".SLDDRW" Then
             sSaveFileType = ".EDRW"
         ElseIf System.IO.Path.GetExtension(sActiveDocumentFullName).ToUpper() = ".SLDPRT" Then
             sSaveFileType = ".EPRT"
+        ElseIf System.IO.Path.GetExtension(sActiveDocumentFullName).ToUpper() = ".SLDASM" Then
+            sSaveFileType = ".EASM"
         End If
 
         'Converted (Save a copy of the active document as different file type)
@@ -835,7 +838,7 @@ Public Class clsSW_LateBind
                         (swConst.swUserPreferenceToggle_e.swIGESExportSketchEntities)
                 sIGES_Settings = sIGES_Settings & vbCrLf & "IGES Export Solid And Surface = " & m_swApp.GetUserPreferenceToggle _
                         (swConst.swUserPreferenceToggle_e.swIGESExportSolidAndSurface)
-                sIGES_Settings = sIGES_Settings & vbCrLf & "IGES High Trim Curve Accuracy = " & m_swApp.GetUserPreferenceIntegerValue _
+                sIGES_Settings = sIGES_Settings & vbCrLf & "IGES High Trim Curve Accuracy = " & m_swApp.GetUserPreferenceToggle _
                         (swConst.swUserPreferenceToggle_e.swIGESHighTrimCurveAccuracy)
                 sIGES_Settings = sIGES_Settings & vbCrLf & vbCrLf & "Use SolidWorks to change these settings."
             End If
@@ -1124,14 +1127,14 @@ Public Class clsSW_LateBind
     End Property
 
     ''' <summary>
-    ''' bValue only sets the DXF no-scale preference; no other toggle can be set through this
+    ''' bValue only sets the DXF no-scale preference; no other preference can be set through this
     ''' method.
     ''' </summary>
     Public Sub SetUserPreferenceToggle(ByVal bValue As Boolean)
-        'sets SolidWorks User preference toggle option of swUserPreferenceToggle_e to the bValue.
+        'sets the SolidWorks DXF no-scale preference, an integer value (1 = 1:1 scale), from bValue.
         'Handy method for setting up standard toggle DXF settings
-        m_swApp.SetUserPreferenceToggle( _
-            swConst.swUserPreferenceIntegerValue_e.swDxfOutputNoScale, bValue)
+        m_swApp.SetUserPreferenceIntegerValue( _
+            swConst.swUserPreferenceIntegerValue_e.swDxfOutputNoScale, IIf(bValue, 1, 0))
     End Sub
 
     Public Function SaveToSTL() As Boolean
@@ -1236,6 +1239,7 @@ Public Class clsSW_LateBind
         sOpenDocuments = GetAllOpenDocumentFullNames("")
         For Each sFile In sOpenDocuments
             If bSaveDocument = True Then
+                ActivateDocByName(sFile)
                 m_swModelDoc.Save3(swConst.swSaveAsOptions_e.swSaveAsOptions_Silent, iErrors, iWarnings)
             End If
 

@@ -47,9 +47,10 @@ End Namespace
 Public Class SldWorks
     Private Shared s_oDocuments As List(Of ModelDoc2)
     Private Shared s_oActiveDoc As ModelDoc2
-    Private Shared s_oPreferences As New Dictionary(Of Integer, Object) From {
-        {SwConst.swUserPreferenceIntegerValue_e.swStepAP, 214}, {SwConst.swUserPreferenceToggle_e.swSTLBinaryFormat, True},
-        {SwConst.swUserPreferenceDoubleValue_e.swSTLDeviation, 0.01}, {SwConst.swUserPreferenceDoubleValue_e.swSTLAngleTolerance, 10.0}}
+    ' Each kind of preference (Integer, Toggle, Double) has its own numbers, so the key is kind and number.
+    Private Shared s_oPreferences As New Dictionary(Of String, Object) From {
+        {"Integer" & SwConst.swUserPreferenceIntegerValue_e.swStepAP, 214}, {"Toggle" & SwConst.swUserPreferenceToggle_e.swSTLBinaryFormat, True},
+        {"Double" & SwConst.swUserPreferenceDoubleValue_e.swSTLDeviation, 0.01}, {"Double" & SwConst.swUserPreferenceDoubleValue_e.swSTLAngleTolerance, 10.0}}
 
     Public Property Visible As Boolean = True
 
@@ -112,24 +113,24 @@ Public Class SldWorks
         Return If(i >= 0 And i + 1 < s_oDocuments.Count, s_oDocuments(i + 1), Nothing)
     End Function
 
-    Friend Shared Function Preference(ByVal iPreference As Integer, ByVal oDefault As Object) As Object
-        Return If(s_oPreferences.ContainsKey(iPreference), s_oPreferences(iPreference), oDefault)
+    Friend Shared Function Preference(ByVal sKind As String, ByVal iPreference As Integer, ByVal oDefault As Object) As Object
+        Return If(s_oPreferences.ContainsKey(sKind & iPreference), s_oPreferences(sKind & iPreference), oDefault)
     End Function
 
     Public Function GetUserPreferenceIntegerValue(ByVal UserPreferenceValue As Integer) As Integer
-        Return Preference(UserPreferenceValue, 0)
+        Return Preference("Integer", UserPreferenceValue, 0)
     End Function
 
     Public Function GetUserPreferenceToggle(ByVal UserPreferenceToggle As Integer) As Boolean
-        Return Preference(UserPreferenceToggle, False)
+        Return Preference("Toggle", UserPreferenceToggle, False)
     End Function
 
     Public Function GetUserPreferenceDoubleValue(ByVal UserPreferenceValue As Integer) As Double
-        Return Preference(UserPreferenceValue, 0.0)
+        Return Preference("Double", UserPreferenceValue, 0.0)
     End Function
 
-    Public Function SetUserPreferenceToggle(ByVal UserPreferenceValue As Integer, ByVal OnFlag As Boolean) As Boolean
-        s_oPreferences(UserPreferenceValue) = OnFlag
+    Public Function SetUserPreferenceIntegerValue(ByVal UserPreferenceValue As Integer, ByVal Value As Integer) As Boolean
+        s_oPreferences("Integer" & UserPreferenceValue) = Value
         Return True
     End Function
 
@@ -375,17 +376,17 @@ Public Class ModelDocExtension
 
     ''' <summary>
     ''' Writes the converted file: its first line names the format and the source document. It
-    ''' fails for a folder that does not exist.
+    ''' fails where the file can't be written, e.g. in a folder that does not exist.
     ''' </summary>
     Friend Function WriteConverted(ByVal sName As String, ByVal oExportData As ExportPdfData) As Boolean
         Dim sFormat As String = UCase(Mid(Path.GetExtension(sName), 2))
         Dim sText As String = sFormat & " of " & m_oDoc.GetPathName & vbLf
-        If sFormat = "DWG" Or sFormat = "DXF" Then sText &= "Scale 1:1: " & SldWorks.Preference(SwConst.swUserPreferenceIntegerValue_e.swDxfOutputNoScale, False) & vbLf
+        If sFormat = "DWG" Or sFormat = "DXF" Then sText &= "Scale 1:1: " & (SldWorks.Preference("Integer", SwConst.swUserPreferenceIntegerValue_e.swDxfOutputNoScale, 0) = 1) & vbLf
         If oExportData IsNot Nothing Then sText &= "3D: " & oExportData.ExportAs3D & vbLf
         Try
             File.WriteAllText(sName, sText)
             Return True
-        Catch ex As IOException
+        Catch ex As Exception When TypeOf ex Is IOException Or TypeOf ex Is UnauthorizedAccessException
             Return False
         End Try
     End Function

@@ -61,8 +61,8 @@ Public Class ExcelTests
                        Dim oSheet = oBook.AddWorksheet("Parts")
                        oSheet.Cell("C1").Value = "Document"
                        oSheet.Cell("C2").Value = "Plate.slddrw"
-                       oSheet.Cell("C3").Value = "Gone.sldprt"
-                       oSheet.Cell("C4").Value = "Plate.slddrw"
+                       oSheet.Cell("C3").Value = "Plate.slddrw"
+                       oSheet.Cell("C4").Value = "Gone.sldprt"
                        oSheet.Cell("C6").Value = "after the gap"
                        oBook.SaveAs(sList)
                    End Using
@@ -100,16 +100,20 @@ Public Class ExcelTests
                    f.txtUseFolderListTab.Text = sFolder
                    f.optDuplicatesYes.Checked = True
                    Assert.Equal("", Docs.StartBatch(f))
-                   Assert.Equal({sFolder & "\Plate.slddrw", sFolder & "\Gone.sldprt", sFolder & "\Plate.slddrw"}, Docs.Results(f).Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString))
-                   Assert.Equal({"Converted OK.", "File not found.", "Converted OK."}, Docs.Statuses(f))
+                   Assert.Equal({sFolder & "\Plate.slddrw", sFolder & "\Plate.slddrw", sFolder & "\Gone.sldprt"}, Docs.Results(f).Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString))
+                   Assert.Equal({"Converted OK.", "Converted OK.", "File not found."}, Docs.Statuses(f))
                    Assert.True(File.Exists(Path.Combine(sFolder, "Plate.igs")))
                    Using oBook As New XLWorkbook(sList)
-                       Assert.Equal({4, 3, 4, 64}, {2, 3, 4, 5}.Select(Function(i) oBook.Worksheet(2).Cell(i, "C").Style.Fill.BackgroundColor.Indexed))
+                       Assert.Equal({4, 4, 3, 64}, {2, 3, 4, 5}.Select(Function(i) oBook.Worksheet(2).Cell(i, "C").Style.Fill.BackgroundColor.Indexed))
                    End Using
 
+                   ' One row per path is run, and each sheet row still takes the colour of its path.
                    f.optDuplicatesNo.Checked = True
                    Docs.StartBatch(f)
-                   Assert.Equal(2, Docs.Results(f).Rows.Count)
+                   Assert.Equal({"Converted OK.", "File not found."}, Docs.Statuses(f))
+                   Using oBook As New XLWorkbook(sList)
+                       Assert.Equal({4, 4, 3, 64}, {2, 3, 4, 5}.Select(Function(i) oBook.Worksheet(2).Cell(i, "C").Style.Fill.BackgroundColor.Indexed))
+                   End Using
                End Sub)
     End Sub
 

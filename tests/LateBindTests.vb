@@ -42,7 +42,16 @@ Public Class LateBindTests
                    Dim lStart As Long = PrintTests.OutputSize()
                    Assert.True(cSW.Print("Plotter", -2, 2, True, False, 75, 1))
                    Assert.Contains("PLOT " & sFiles(2) & vbLf, PrintTests.PlotterReceived(lStart, "PLOT " & sFiles(2)))
-                   Docs.CloseAll(oSW)
+
+                   ' Closing all with saving saves each open document, not only the current one.
+                   Dim sDrawings() As String = {Docs.Make(sFolder, "A.slddrw", "Sheet S1 0.42 0.297", "Note OLD"), Docs.Make(sFolder, "B.slddrw", "Sheet S1 0.42 0.297", "Note OLD")}
+                   For Each sDrawing As String In sDrawings
+                       Assert.True(cSW.OpenDoc(sDrawing))
+                       cSW.TextNoteSearchReplace(lMatches, {"", "OLD"}, {"", "NEW"}, False)
+                   Next
+                   cSW.CloseAllDocuments(True)
+                   Assert.Null(oSW.GetFirstDocument)
+                   Assert.Equal({"Note NEW", "Note NEW"}, sDrawings.Select(Function(s) File.ReadAllLines(s)(1)))
                End Sub)
     End Sub
 

@@ -119,6 +119,10 @@ Public Class PrintTests
                    f.Option23.Checked = True
                    f.txtSheetNumber.Text = "two"
                    Assert.Equal("Please enter the sheet number to print.", Docs.StartBatch(f))
+                   f.Option23.Checked = False
+                   f.txtNumberCopies.Text = "two"
+                   Assert.Equal("Please enter the number of copies to print.", Docs.StartBatch(f))
+                   f.txtNumberCopies.Text = "1"
                    Assert.Null(Docs.Results(f))
                End Sub)
     End Sub

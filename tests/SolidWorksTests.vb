@@ -27,11 +27,17 @@ Public Class SolidWorksTests
                                  "Frame.CGR", "Frame.EDRW", "Frame.dwg", "Frame.dxf", "Frame.igs", "Frame.jpg", "Frame.pdf", "Frame.step", "Frame.stl", "Frame.tif"},
                                 Directory.GetFiles(sOut).Select(Function(s) Path.GetFileName(s)).OrderBy(Function(s) s, StringComparer.Ordinal))
 
-                   Docs.CheckOnly(f, f.chkSaveToDXF)
+                   ' A save that fails (here onto a folder) fails its row, even when a later format is saved.
+                   Directory.CreateDirectory(Path.Combine(sFolder, "Bracket.dxf"))
+                   Dim sAssembly As String = Docs.Make(sFolder, "Base.sldasm", "assembly")
+                   Docs.DropList(f, f.TabPage7, {sFiles(0), sFiles(2), sAssembly})
+                   Docs.CheckOnly(f, f.chkSaveToDXF, f.chkSaveToeDrawings, f.chkSaveToTIF)
                    f.chkSaveToDWGScale1To1.Checked = False
                    f.radUseInitialFileLocationConvertion.Checked = True
                    Docs.StartBatch(f)
+                   Assert.Equal({"Converted OK.", "Converting failed.", "Converted OK."}, Docs.Statuses(f))
                    Assert.Equal("DXF of " & sFiles(0) & "|Scale 1:1: False", FirstLines(Path.Combine(sFolder, "Frame.dxf")))
+                   Assert.True(File.Exists(Path.Combine(sFolder, "Bracket.tif")) And File.Exists(Path.Combine(sFolder, "Base.EASM")))
                End Sub)
     End Sub
 
