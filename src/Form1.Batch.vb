@@ -406,10 +406,10 @@ Partial Public Class Form1
         End If
         FolderBrowserDialog1.Description = "Select a Folder"
 
-        Dim resultfoto As Windows.Forms.DialogResult
+        Dim result As Windows.Forms.DialogResult
 
-        resultfoto = FolderBrowserDialog1.ShowDialog
-        If resultfoto = Windows.Forms.DialogResult.OK Then
+        result = FolderBrowserDialog1.ShowDialog
+        If result = Windows.Forms.DialogResult.OK Then
 
             txtUseFolderListTab.Text = FolderBrowserDialog1.SelectedPath
 

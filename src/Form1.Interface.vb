@@ -350,7 +350,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub GradientsSample_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
+    Private Sub Form1_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         DrawGradient(Color.CornflowerBlue, Color.White, sender)
 
     End Sub

@@ -161,20 +161,20 @@ Partial Public Class Form1
             'Set up the User Control Search Folder
             'Format the Single Column of the Datagridview with a Hyper Link for double clicking it
 
-            Dim cPathFileName5 As New DataGridViewLinkColumn()
+            Dim cPathFileNameSearchFolders As New DataGridViewLinkColumn()
             ' Must match the data source column name, as for the drag and drop grid.
-            cPathFileName5.DataPropertyName = "Path and File Name"
+            cPathFileNameSearchFolders.DataPropertyName = "Path and File Name"
 
-            cPathFileName5.Name = "Path and File Name"
-            cPathFileName5.HeaderText = "Path and File Name"
+            cPathFileNameSearchFolders.Name = "Path and File Name"
+            cPathFileNameSearchFolders.HeaderText = "Path and File Name"
 
-            cPathFileName5.SortMode = DataGridViewColumnSortMode.Automatic
-            cPathFileName5.AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
+            cPathFileNameSearchFolders.SortMode = DataGridViewColumnSortMode.Automatic
+            cPathFileNameSearchFolders.AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
 
-            UserDGV1_SearchFolders.DataGridView1.Columns.Add(cPathFileName5)
+            UserDGV1_SearchFolders.DataGridView1.Columns.Add(cPathFileNameSearchFolders)
             UserDGV1_SearchFolders.DataGridView1.AutoGenerateColumns = False
 
-            cPathFileName5.Width = 780
+            cPathFileNameSearchFolders.Width = 780
 
             UserDGV1_SearchFolders.DataGridView1.DefaultCellStyle = dgvCellStyle
             UserDGV1_SearchFolders.DataGridView1.AllowUserToAddRows = False

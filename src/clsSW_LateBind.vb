@@ -429,7 +429,7 @@ Public Class clsSW_LateBind
         'Works with .sldprt, .sldasm and .slddrw files, returns True if opens OK or if doc already open
         'Does not give access dialogs, returns false if the document not open, including if read only or restricted
         Dim swDocumentType As Integer
-        Dim lRetail As Integer
+        Dim lErrors As Integer
         Dim lDummy As Integer
         Try
             ' The type test is a plain substring search on the lowered full path, checked in the
@@ -448,7 +448,7 @@ Public Class clsSW_LateBind
             End If
             ' m_swModelDoc is overwritten with the result, so a failed open leaves it Nothing
             ' rather than keeping the previous document.
-            m_swModelDoc = m_swApp.OpenDoc6(sDocumentName, swDocumentType, &H21, "", lRetail, lDummy)
+            m_swModelDoc = m_swApp.OpenDoc6(sDocumentName, swDocumentType, &H21, "", lErrors, lDummy)
             If m_swModelDoc Is Nothing Then
                 Return False
             Else
@@ -732,14 +732,14 @@ Public Class clsSW_LateBind
     Public ReadOnly Property GetDXF_Settings() As String
         Get
             Dim sMsg As String = "Current DXF Settings:"
-            Dim iNoScale As Integer
+            Dim iDxfVersion As Integer
 
             If Not m_swApp Is Nothing Then
                 ' Values 0 to 5 map to R12 through R2007; any other value leaves the format line
                 ' out. When m_swApp is Nothing, only the heading is returned.
-                iNoScale = m_swApp.GetUserPreferenceIntegerValue(swConst.swUserPreferenceIntegerValue_e.swDxfVersion)
+                iDxfVersion = m_swApp.GetUserPreferenceIntegerValue(swConst.swUserPreferenceIntegerValue_e.swDxfVersion)
 
-                Select Case iNoScale
+                Select Case iDxfVersion
                     Case 0
                         sMsg = sMsg & vbCrLf & "Dxf Format = R12"
                     Case 1
