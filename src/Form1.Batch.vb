@@ -497,11 +497,11 @@ Partial Public Class Form1
             ' Status text must match these strings exactly; any other status leaves the cell
             ' uncoloured.
             If DR("Status").ToString = "Printed OK." Or DR("Status").ToString = "Converted OK." Or DR("Status").ToString = "Zipped OK." Then
-                m_cExcel.ColorInterior(iRowIndex, txtReadLookUpColumn.Text, CShort(4))
+                m_cExcel.ColorInterior(iRowIndex, txtReadLookUpColumn.Text, 4)
             ElseIf DR("Status").ToString = "Cannot open file." Then
-                m_cExcel.ColorInterior(iRowIndex, txtReadLookUpColumn.Text, CShort(7))
+                m_cExcel.ColorInterior(iRowIndex, txtReadLookUpColumn.Text, 7)
             ElseIf DR("Status").ToString = "File not found." Then
-                m_cExcel.ColorInterior(iRowIndex, txtReadLookUpColumn.Text, CShort(3))
+                m_cExcel.ColorInterior(iRowIndex, txtReadLookUpColumn.Text, 3)
             End If
             iRowIndex = iRowIndex + 1
         Next

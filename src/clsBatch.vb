@@ -325,15 +325,13 @@ Partial Public Class clsBatch
                 Dim bPrintSheetBySheet As Boolean
                 Dim dtUserSWDocProperty As DataTable = Nothing
                 Dim cntr As Windows.Forms.Control
-                Dim sTextSave As String
                 ' The first checked radio button decides the sheet, matched by its caption text.
                 ' iSheetNumber is declared outside the row loop, so if none of the three captions
                 ' is checked it keeps the previous row's value, or 0 on the first row.
                 For Each cntr In m_cntrPrintSheetOptions
                     If cntr.GetType Is GetType(Windows.Forms.RadioButton) Then
                         If CType(cntr, Windows.Forms.RadioButton).Checked = True Then
-                            sTextSave = cntr.Text
-                            Select Case sTextSave
+                            Select Case cntr.Text
                                 Case "Active Sheet" : iSheetNumber = GetActiveSheetNumber() : Exit For
                                 ' Sheet number 0 stands for all sheets.
                                 Case "All Sheets" : iSheetNumber = 0 : Exit For
@@ -505,8 +503,6 @@ Partial Public Class clsBatch
         Next
         If Not dtFiles.Columns.Contains("Date") Then dtFiles.Columns.Add("Date", GetType(System.DateTime))
         Windows.Forms.Application.DoEvents()
-        If TabFileSelection.SelectedTab.Text <> "Active Drawing" Then
-        End If
         SetUserDGV1_BatchResults(dgv)
 
         If bZipFilesIndividually Then
