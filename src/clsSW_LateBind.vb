@@ -688,7 +688,7 @@ Public Class clsSW_LateBind
         'value that indicates which version of SOLIDWORKS to save the document as (0 = current version)
         'value that indicates the SaveAs options to use (0 = none)
         'returns 0 if the document saved successfully
-        If m_swModelDoc.SaveAs3(sActiveDocumentFullName, 0, 0) = 0 Then Return True
+        If m_swModelDoc.SaveAs3(sActiveDocumentFullName, swSaveAsVersion_e.swSaveAsCurrentVersion, 0) = 0 Then Return True
         ' Only a SaveAs3 result of 0 counts as success; any other code gives False with no detail.
         Return False
     End Function
@@ -708,7 +708,7 @@ Public Class clsSW_LateBind
         sActiveDocumentFullName = System.IO.Path.ChangeExtension(sActiveDocumentFullName, sSaveFileType)
         ' SaveAs4's error and warning codes are dropped; only its Boolean result reaches the
         ' caller.
-        Return m_swModelDoc.SaveAs4(sActiveDocumentFullName, 0, _
+        Return m_swModelDoc.SaveAs4(sActiveDocumentFullName, swSaveAsVersion_e.swSaveAsCurrentVersion, _
                                     0, iError, iWarning)
     End Function
 
@@ -725,7 +725,7 @@ Public Class clsSW_LateBind
         ' The same folder rule as SaveToCATIA applies: bUseFolder must convert to True, and the
         ' location must end with a separator.
         If bUseFolder = True Then sActiveDocumentFullName = sConvertedFileLocation + Path.GetFileName(sActiveDocumentFullName)
-        Return m_swModelDoc.SaveAs4(sActiveDocumentFullName, 0, _
+        Return m_swModelDoc.SaveAs4(sActiveDocumentFullName, swSaveAsVersion_e.swSaveAsCurrentVersion, _
                                     0, iError, iWarning)
     End Function
 
@@ -772,7 +772,7 @@ Public Class clsSW_LateBind
         'Converted (Save a copy of the active document as different file type)
         'NOTE If the .sldprt or .sldasm converted to older sw version, with a lot of change sw can fall over
         sActiveDocumentFullName = System.IO.Path.ChangeExtension(sActiveDocumentFullName, sSaveFileType)
-        Return m_swModelDoc.SaveAs4(sActiveDocumentFullName, 0, _
+        Return m_swModelDoc.SaveAs4(sActiveDocumentFullName, swSaveAsVersion_e.swSaveAsCurrentVersion, _
                                     0, iError, iWarning)
     End Function
 
@@ -788,7 +788,7 @@ Public Class clsSW_LateBind
         'NOTE If the .sldprt or .sldasm converted to older sw version, with a lot of change sw can fall over
         sActiveDocumentFullName = System.IO.Path.ChangeExtension(sActiveDocumentFullName, sSaveFileType)
         If bUseFolder = True Then sActiveDocumentFullName = sConvertedFileLocation + Path.GetFileName(sActiveDocumentFullName)
-        Return m_swModelDoc.SaveAs4(sActiveDocumentFullName, 0, _
+        Return m_swModelDoc.SaveAs4(sActiveDocumentFullName, swSaveAsVersion_e.swSaveAsCurrentVersion, _
                                     0, iError, iWarning)
     End Function
 
@@ -815,7 +815,7 @@ Public Class clsSW_LateBind
         sActiveDocumentFullName = Path.ChangeExtension(sActiveDocumentFullName, sSaveFileType)
         If bUseFolder = True Then sActiveDocumentFullName = sConvertedFileLocation + Path.GetFileName(sActiveDocumentFullName)
         sActiveDocumentFullName = Path.ChangeExtension(sActiveDocumentFullName, sSaveFileType)
-        If m_swModelDoc.SaveAs3(sActiveDocumentFullName, 0, 0) = 0 Then Return True
+        If m_swModelDoc.SaveAs3(sActiveDocumentFullName, swSaveAsVersion_e.swSaveAsCurrentVersion, 0) = 0 Then Return True
         Return False
     End Function
 
@@ -856,7 +856,7 @@ Public Class clsSW_LateBind
         'Converted (Save a copy of the active document as different file type)
         'NOTE If the .sldprt or .sldasm converted to older sw version, with a lot of change sw can fall over
         sActiveDocumentFullName = System.IO.Path.ChangeExtension(sActiveDocumentFullName, sSaveFileType)
-        Return m_swModelDoc.SaveAs4(sActiveDocumentFullName, 0, _
+        Return m_swModelDoc.SaveAs4(sActiveDocumentFullName, swSaveAsVersion_e.swSaveAsCurrentVersion, _
                                     0, iError, iWarning)
     End Function
 
@@ -871,7 +871,7 @@ Public Class clsSW_LateBind
         'NOTE If the .sldprt or .sldasm converted to older sw version, with a lot of change sw can fall over
         sActiveDocumentFullName = System.IO.Path.ChangeExtension(sActiveDocumentFullName, sSaveFileType)
         If bUseFolder = True Then sActiveDocumentFullName = sConvertedFileLocation + Path.GetFileName(sActiveDocumentFullName)
-        Return m_swModelDoc.SaveAs4(sActiveDocumentFullName, 0, _
+        Return m_swModelDoc.SaveAs4(sActiveDocumentFullName, swSaveAsVersion_e.swSaveAsCurrentVersion, _
                                     0, iError, iWarning)
     End Function
 
@@ -886,7 +886,7 @@ Public Class clsSW_LateBind
         'Converted (Save a copy of the active document as different file type)
         'NOTE If the .sldprt or .sldasm converted to older sw version, with a lot of change sw can fall over
         sActiveDocumentFullName = System.IO.Path.ChangeExtension(sActiveDocumentFullName, sSaveFileType)
-        Return m_swModelDoc.SaveAs4(sActiveDocumentFullName, 0, _
+        Return m_swModelDoc.SaveAs4(sActiveDocumentFullName, swSaveAsVersion_e.swSaveAsCurrentVersion, _
                                     0, iError, iWarning)
     End Function
 
@@ -901,7 +901,7 @@ Public Class clsSW_LateBind
         'NOTE If the .sldprt or .sldasm converted to older sw version, with a lot of change sw can fall over
         sActiveDocumentFullName = System.IO.Path.ChangeExtension(sActiveDocumentFullName, sSaveFileType)
         If bUseFolder = True Then sActiveDocumentFullName = sConvertedFileLocation + Path.GetFileName(sActiveDocumentFullName)
-        Return m_swModelDoc.SaveAs4(sActiveDocumentFullName, 0, _
+        Return m_swModelDoc.SaveAs4(sActiveDocumentFullName, swSaveAsVersion_e.swSaveAsCurrentVersion, _
                                     0, iError, iWarning)
     End Function
 
@@ -915,7 +915,7 @@ Public Class clsSW_LateBind
         'Converted (Save a copy of the active document as different file type)
         'NOTE If the .sldprt or .sldasm converted to older sw version, with a lot of change sw can fall over
         sActiveDocumentFullName = System.IO.Path.ChangeExtension(sActiveDocumentFullName, sSaveFileType)
-        Return m_swModelDoc.SaveAs4(sActiveDocumentFullName, 0, _
+        Return m_swModelDoc.SaveAs4(sActiveDocumentFullName, swSaveAsVersion_e.swSaveAsCurrentVersion, _
                                     0, iError, iWarning)
     End Function
 
@@ -930,7 +930,7 @@ Public Class clsSW_LateBind
         'NOTE If the .sldprt or .sldasm converted to older sw version, with a lot of change sw can fall over
         sActiveDocumentFullName = System.IO.Path.ChangeExtension(sActiveDocumentFullName, sSaveFileType)
         If bUseFolder = True Then sActiveDocumentFullName = sConvertedFileLocation + Path.GetFileName(sActiveDocumentFullName)
-        Return m_swModelDoc.SaveAs4(sActiveDocumentFullName, 0, _
+        Return m_swModelDoc.SaveAs4(sActiveDocumentFullName, swSaveAsVersion_e.swSaveAsCurrentVersion, _
                                     0, iError, iWarning)
     End Function
 
@@ -1007,7 +1007,7 @@ Public Class clsSW_LateBind
         'Converted (Save a copy of the active document as different file type)
         'NOTE If the .sldprt or .sldasm converted to older sw version, with a lot of change sw can fall over
         sActiveDocumentFullName = System.IO.Path.ChangeExtension(sActiveDocumentFullName, sSaveFileType)
-        Return m_swModelDoc.SaveAs4(sActiveDocumentFullName, 0, _
+        Return m_swModelDoc.SaveAs4(sActiveDocumentFullName, swSaveAsVersion_e.swSaveAsCurrentVersion, _
                                     0, iError, iWarning)
     End Function
 
@@ -1022,7 +1022,7 @@ Public Class clsSW_LateBind
         'NOTE If the .sldprt or .sldasm converted to older sw version, with a lot of change sw can fall over
         sActiveDocumentFullName = System.IO.Path.ChangeExtension(sActiveDocumentFullName, sSaveFileType)
         If bUseFolder = True Then sActiveDocumentFullName = sConvertedFileLocation + Path.GetFileName(sActiveDocumentFullName)
-        Return m_swModelDoc.SaveAs4(sActiveDocumentFullName, 0, _
+        Return m_swModelDoc.SaveAs4(sActiveDocumentFullName, swSaveAsVersion_e.swSaveAsCurrentVersion, _
                                     0, iError, iWarning)
     End Function
 
@@ -1064,7 +1064,7 @@ Public Class clsSW_LateBind
         'Converted (Save a copy of the active document as different file type)
         'NOTE If the .sldprt or .sldasm converted to older sw version, with a lot of change sw can fall over
         sActiveDocumentFullName = System.IO.Path.ChangeExtension(sActiveDocumentFullName, sSaveFileType)
-        Return m_swModelDoc.SaveAs4(sActiveDocumentFullName, 0, _
+        Return m_swModelDoc.SaveAs4(sActiveDocumentFullName, swSaveAsVersion_e.swSaveAsCurrentVersion, _
                                     0, iError, iWarning)
     End Function
 
@@ -1079,7 +1079,7 @@ Public Class clsSW_LateBind
         'NOTE If the .sldprt or .sldasm converted to older sw version, with a lot of change sw can fall over
         sActiveDocumentFullName = System.IO.Path.ChangeExtension(sActiveDocumentFullName, sSaveFileType)
         If bUseFolder = True Then sActiveDocumentFullName = sConvertedFileLocation + Path.GetFileName(sActiveDocumentFullName)
-        Return m_swModelDoc.SaveAs4(sActiveDocumentFullName, 0, _
+        Return m_swModelDoc.SaveAs4(sActiveDocumentFullName, swSaveAsVersion_e.swSaveAsCurrentVersion, _
                                     0, iError, iWarning)
     End Function
 
@@ -1147,7 +1147,7 @@ Public Class clsSW_LateBind
         'Converted (Save a copy of the active document as different file type)
         'NOTE If the .sldprt or .sldasm converted to older sw version, with a lot of change sw can fall over
         sActiveDocumentFullName = System.IO.Path.ChangeExtension(sActiveDocumentFullName, sSaveFileType)
-        Return m_swModelDoc.SaveAs4(sActiveDocumentFullName, 0, _
+        Return m_swModelDoc.SaveAs4(sActiveDocumentFullName, swSaveAsVersion_e.swSaveAsCurrentVersion, _
                                     0, iError, iWarning)
     End Function
 
@@ -1162,7 +1162,7 @@ Public Class clsSW_LateBind
         'NOTE If the .sldprt or .sldasm converted to older sw version, with a lot of change sw can fall over
         sActiveDocumentFullName = System.IO.Path.ChangeExtension(sActiveDocumentFullName, sSaveFileType)
         If bUseFolder = True Then sActiveDocumentFullName = sConvertedFileLocation + Path.GetFileName(sActiveDocumentFullName)
-        Return m_swModelDoc.SaveAs4(sActiveDocumentFullName, 0, _
+        Return m_swModelDoc.SaveAs4(sActiveDocumentFullName, swSaveAsVersion_e.swSaveAsCurrentVersion, _
                                     0, iError, iWarning)
     End Function
 
@@ -1176,7 +1176,7 @@ Public Class clsSW_LateBind
         'Converted (Save a copy of the active document as different file type)
         'NOTE If the .sldprt or .sldasm converted to older sw version, with a lot of change sw can fall over
         sActiveDocumentFullName = System.IO.Path.ChangeExtension(sActiveDocumentFullName, sSaveFileType)
-        Return m_swModelDoc.SaveAs4(sActiveDocumentFullName, 0, _
+        Return m_swModelDoc.SaveAs4(sActiveDocumentFullName, swSaveAsVersion_e.swSaveAsCurrentVersion, _
                                     0, iError, iWarning)
     End Function
 
@@ -1191,7 +1191,7 @@ Public Class clsSW_LateBind
         'NOTE If the .sldprt or .sldasm converted to older sw version, with a lot of change sw can fall over
         sActiveDocumentFullName = System.IO.Path.ChangeExtension(sActiveDocumentFullName, sSaveFileType)
         If bUseFolder = True Then sActiveDocumentFullName = sConvertedFileLocation + Path.GetFileName(sActiveDocumentFullName)
-        Return m_swModelDoc.SaveAs4(sActiveDocumentFullName, 0, _
+        Return m_swModelDoc.SaveAs4(sActiveDocumentFullName, swSaveAsVersion_e.swSaveAsCurrentVersion, _
                                     0, iError, iWarning)
     End Function
     '**************************************************************************************************
